@@ -13,7 +13,7 @@ Partial Class Pharmacy_DepartmentReturnSearch
         If IsPostBack = False Then
             ' Both boxes and every ConvertToDate call use "dd/MM/yyyy" with invariant culture;
             ' changing one alone breaks parsing.
-            txtfrom.Value = Today.Date.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+            txtfrom.Value = Today.AddDays(-1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             txtto.Value = Today.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             _genFunc.ConvertToDate(txtfrom.Value, tfrom, "dd/MM/yyyy")
             _genFunc.ConvertToDate(txtto.Value, tTo, "dd/MM/yyyy")
